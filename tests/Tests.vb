@@ -60,7 +60,7 @@ Module Tests
     Private Sub ParameterÄndern()
         Dim Vorher As Byte() = File.ReadAllBytes(Datenbank)
         Geöffnet(Function(Fenster) Fenster.Button2).Close()
-        Erwarte(Convert.ToBase64String(File.ReadAllBytes(Datenbank)) = Convert.ToBase64String(Vorher), "the database changed")
+        Erwarte(File.ReadAllBytes(Datenbank).SequenceEqual(Vorher), "the database changed")
     End Sub
 
     Private Sub Auswertung()
