@@ -56,10 +56,6 @@ Public Class Form1
         Dim Verhältnis_n_BO_GE As Double
         Dim Verhältnis_n_BO_OP As Double
 
-        ' File number 1 is opened for output, which replaces any existing Krankenhaus.wcl. Button3
-        ' uses number 2, so the two handles never collide.
-        FileOpen(1, Application.StartupPath & "\Krankenhaus.wcl", OpenMode.Output)
-
         ' Clearing first means the values below come only from this read, not from rows left over
         ' from an earlier click, so edits made in the database show up in the next model.
         KrK_Daten1.Clear()
@@ -95,6 +91,10 @@ Public Class Form1
             Verhältnis_n_BO_GE = .Item("Verhältnis_n_BO_GE")
             Verhältnis_n_BO_OP = .Item("Verhältnis_n_BO_OP")
         End With
+
+        ' File number 1 is opened for output, which replaces any existing Krankenhaus.wcl. Button3
+        ' uses number 2, so the two handles never collide.
+        FileOpen(1, Application.StartupPath & "\Krankenhaus.wcl", OpenMode.Output)
 
         ' The header, options and display blocks up to DETAIL are constant text; no database value
         ' enters them.
@@ -672,7 +672,8 @@ Public Class Form1
         PrintLine(1, "  END")
         ' The OP cycle time is a TNORMAL expression built from half and double Dauer_OP, with 60
         ' and 30 fixed between them. For example, Dauer_OP 120 prints "TNORMAL (60,60,30,240,1)".
-        PrintLine(1, "  CYCLE TIME: TNORMAL (" & Dauer_OP / 2 & ",60,30," & Dauer_OP * 2 & ",1);")
+        ' Str writes an odd Dauer_OP's half with a decimal point in any culture, as in 60.5.
+        PrintLine(1, "  CYCLE TIME: TNORMAL (" & Trim(Str(Dauer_OP / 2)) & ",60,30," & Dauer_OP * 2 & ",1);")
         PrintLine(1, "  INPUT RULE: PULL from Station_OP;")
         PrintLine(1, "  OUTPUT RULE: PUSH to Station_Beobachtung;")
         PrintLine(1, "  ACTIONS, Out")

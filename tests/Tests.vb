@@ -18,7 +18,7 @@ Module Tests
         Prüfe("Starten Simulation writes the model from the database row", AddressOf StartenSimulation)
         Prüfe("Parameter ändern returns after the database program, database unchanged", AddressOf ParameterÄndern)
         Prüfe("Auswertung shows minimum, mean and maximum in days", AddressOf Auswertung)
-        Prüfe("a changed row changes the next model of the same window", AddressOf GeänderteZeile)
+        Prüfe("a changed row changes the next model of the same window, with a decimal point", AddressOf GeänderteZeile)
         Prüfe("an empty results file leaves the mean NaN", AddressOf LeereErgebnisse)
         Console.WriteLine(Bestanden & " passed, " & Fehlgeschlagen & " failed")
         Return Fehlgeschlagen
@@ -74,19 +74,24 @@ Module Tests
 
     Private Sub GeänderteZeile()
         Dim Original As Byte() = File.ReadAllBytes(Datenbank)
+        Dim Kultur As CultureInfo = Thread.CurrentThread.CurrentCulture
         Try
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
             Using Fenster As Form1 = Geöffnet(Function(F) F.Button1)
                 Using Verbindung As New SqliteConnection("Data Source=" & Datenbank)
                     Verbindung.Open()
-                    Using Befehl As New SqliteCommand("UPDATE Daten_krhs SET Anzahl_Betten = @Betten", Verbindung)
+                    Using Befehl As New SqliteCommand("UPDATE Daten_krhs SET Anzahl_Betten = @Betten, Dauer_OP = @OP", Verbindung)
                         Befehl.Parameters.AddWithValue("@Betten", 40)
+                        Befehl.Parameters.AddWithValue("@OP", 121)
                         Befehl.ExecuteNonQuery()
                     End Using
                 End Using
                 Fenster.Button1.PerformClick()
                 Erwarte(File.ReadAllText(Modell).Contains("IF Anzahl_Patienten < 40"), "the second model kept the old row")
+                Erwarte(File.ReadAllText(Modell).Contains("CYCLE TIME: TNORMAL (60.5,60,30,242,1);"), "a decimal comma in TNORMAL")
             End Using
         Finally
+            Thread.CurrentThread.CurrentCulture = Kultur
             File.WriteAllBytes(Datenbank, Original)
         End Try
     End Sub
