@@ -16,15 +16,9 @@ Namespace Global.System.Data.OleDb
         Public Property ConnectionString As String
     End Class
 
+    ' The form only hands these to its insert command, which it never runs, so nothing is kept.
     Public Class OleDbParameter
-        Private ReadOnly Name As String
-        Private ReadOnly Typ As OleDbType
-        Private ReadOnly Spalte As String
-
         Public Sub New(ByVal parameterName As String, ByVal dbType As OleDbType, ByVal size As Integer, ByVal direction As ParameterDirection, ByVal isNullable As Boolean, ByVal precision As Byte, ByVal scale As Byte, ByVal srcColumn As String, ByVal srcVersion As DataRowVersion, ByVal value As Object)
-            Name = parameterName
-            Typ = dbType
-            Spalte = srcColumn
         End Sub
     End Class
 
