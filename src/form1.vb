@@ -501,7 +501,7 @@ Public Class Form1
         PrintLine(1, "  Add")
         ' Each patient records the current time in Eintrittszeit on entering the waiting room.
         ' N_Untersuchung later writes TIME minus this value, so the measured stay starts here.
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "Eintrittszeit = TIME")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "Eintrittszeit = TIME")
         PrintLine(1, "  End Actions")
         PrintLine(1, "  REPORTING: Individual;")
         PrintLine(1, "  SHIFT: undefined,0;")
@@ -532,16 +532,16 @@ Public Class Form1
         ' After the first examination, a draw below Verhältnis_E_Untersuchung marks the patient
         ' for surgery with a random urgency from 1 to 6. Otherwise the patient is sent to
         ' observation with urgency 0. A ratio of 30 prints "IF IUNIFORM (0,100,1) < 30".
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "IF IUNIFORM (0,100,1) < " & Verhältnis_E_Untersuchung & " ")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""OP""")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "Dringlichkeit = IUNIFORM (1,6,1)")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "ELSE")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""Beobachtung""")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "Dringlichkeit = 0")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "ENDIF")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "IF IUNIFORM (0,100,1) < " & Verhältnis_E_Untersuchung & " ")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""OP""")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "Dringlichkeit = IUNIFORM (1,6,1)")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "ELSE")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""Beobachtung""")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "Dringlichkeit = 0")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "ENDIF")
         ' vwzeit gets the observation period for both outcomes. Station_Beobachtung uses it as the
         ' minimum stay, while Station_OP overwrites it with the entry time.
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "vwzeit = " & Zeitraum & "")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "vwzeit = " & Zeitraum)
         PrintLine(1, "  End Actions")
         PrintLine(1, "  INPUT RULE: PULL from Warteraum_E_Untersuchung;")
         ' When a bed is free (Anzahl_Patienten below Anzahl_Betten), surgery cases go to
@@ -551,7 +551,7 @@ Public Class Form1
         ' occupancy count at the moment of admission.
         PrintLine(1, "  OUTPUT RULE: IF Zustand = ""OP""")
         ' Anzahl_Betten is printed into the rule, so 50 gives "IF Anzahl_Patienten < 50".
-        PrintLine(1, "               " & vbTab & "IF Anzahl_Patienten < " & Anzahl_Betten & "")
+        PrintLine(1, "               " & vbTab & "IF Anzahl_Patienten < " & Anzahl_Betten)
         PrintLine(1, "               " & vbTab & vbTab & "IF Zählen () = 0")
         PrintLine(1, "               " & vbTab & vbTab & vbTab & "PUSH to Station_OP")
         PrintLine(1, "               " & vbTab & vbTab & "ENDIF")
@@ -559,7 +559,7 @@ Public Class Form1
         PrintLine(1, "               " & vbTab & vbTab & "PUSH to Notaufnahme")
         PrintLine(1, "               " & vbTab & "ENDIF")
         PrintLine(1, "               ELSE ")
-        PrintLine(1, "               " & vbTab & "IF Anzahl_Patienten < " & Anzahl_Betten & "")
+        PrintLine(1, "               " & vbTab & "IF Anzahl_Patienten < " & Anzahl_Betten)
         PrintLine(1, "               " & vbTab & vbTab & "IF Zählen () = 0")
         PrintLine(1, "               " & vbTab & vbTab & vbTab & "PUSH to Station_Beobachtung")
         PrintLine(1, "               " & vbTab & vbTab & "ENDIF")
@@ -596,7 +596,7 @@ Public Class Form1
         PrintLine(1, "  * Of: (TIME - vwzeit) * Dringlichkeit;")
         PrintLine(1, "  ACTIONS, In")
         PrintLine(1, "  Add")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "vwzeit = TIME")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "vwzeit = TIME")
         PrintLine(1, "  End Actions")
         PrintLine(1, "  REPORTING: Individual;")
         PrintLine(1, "  SHIFT: undefined,0;")
@@ -681,8 +681,8 @@ Public Class Form1
         ' On leaving surgery the patient gets the post-operative observation time and the Post_OP
         ' state that N_Untersuchung tests. For example, Beobachtung_OP of 2 days prints "vwzeit =
         ' 2880".
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "vwzeit = " & Beobachtung_OP & "")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "Zustand = ""Post_OP""")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "vwzeit = " & Beobachtung_OP)
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "Zustand = ""Post_OP""")
         PrintLine(1, "  End Actions")
         PrintLine(1, "  Output_From: Front;")
         PrintLine(1, "  REPORTING: Individual;")
@@ -712,31 +712,31 @@ Public Class Form1
         ' The draw a is stored once and reused by both tests in the non-Post_OP branch. The two
         ' thresholds therefore split a single number into three ranges instead of drawing twice.
         PrintLine(1, "DIM a AS INTEGER")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "IF Zustand = ""Post_OP"" ")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "IF Zustand = ""Post_OP"" ")
         ' Post-operative patients who draw below Verhältnis_Postop get another observation, whose
         ' length is a NEGEXP draw built from the observation period. All other Post_OP patients
         ' are marked Gesund with vwzeit 0.
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "IF IUNIFORM (0,100,1) < " & Verhältnis_Postop & " ")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "vwzeit = NEGEXP (" & Zeitraum & ",1)")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "ELSE")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "vwzeit = 0")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""Gesund""")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "ENDIF")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "ELSE")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "a = IUNIFORM (0,100,1)")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "IF a < " & Verhältnis_n_BO_OP & " ")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""OP""")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Dringlichkeit = IUNIFORM (1,6,1)")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "IF IUNIFORM (0,100,1) < " & Verhältnis_Postop & " ")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "vwzeit = NEGEXP (" & Zeitraum & ",1)")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "ELSE")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "vwzeit = 0")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""Gesund""")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "ENDIF")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "ELSE")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "a = IUNIFORM (0,100,1)")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "IF a < " & Verhältnis_n_BO_OP & " ")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""OP""")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Dringlichkeit = IUNIFORM (1,6,1)")
         ' The upper bound is added in VB before printing, because + binds tighter than &. With 20
         ' and 50 the line prints "ELSEIF a < 70". Draws below 20 go back to surgery, draws from 20
         ' to 69 are discharged, and the rest observe again for the full period.
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "ELSEIF a < " & Verhältnis_n_BO_OP + Verhältnis_n_BO_GE & " ")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "vwzeit = 0")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""Gesund""")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "ELSE")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "vwzeit = " & Zeitraum & "")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "ENDIF")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "ENDIF")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "ELSEIF a < " & Verhältnis_n_BO_OP + Verhältnis_n_BO_GE & " ")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "vwzeit = 0")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Zustand = ""Gesund""")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "ELSE")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "vwzeit = " & Zeitraum)
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "ENDIF")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "ENDIF")
         PrintLine(1, "  End Actions")
         PrintLine(1, "  INPUT RULE: PULL from Station_Beobachtung;")
         ' OP patients return to Station_OP without calling Zählen, so their bed stays counted. A
@@ -755,10 +755,10 @@ Public Class Form1
         PrintLine(1, "  Add")
         ' Only discharged patients (vwzeit 0) write their stay TIME - Eintrittszeit to Ergebnisse
         ' and free a bed in the count.
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "IF vwzeit = 0 ")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "WRITE Ergebnisse TIME - Eintrittszeit")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & vbTab & "Anzahl_Patienten = Anzahl_Patienten - 1")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "ENDIF")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "IF vwzeit = 0 ")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "WRITE Ergebnisse TIME - Eintrittszeit")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & vbTab & "Anzahl_Patienten = Anzahl_Patienten - 1")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "ENDIF")
         PrintLine(1, "  End Actions")
         PrintLine(1, "  Output_From: Front;")
         PrintLine(1, "  REPORTING: Individual;")
@@ -790,8 +790,8 @@ Public Class Form1
         PrintLine(1, "  Add")
         ' Zählen's only effect is to increment Anzahl_Patienten. Returning 0 lets it sit inside an
         ' IF of the output rules without changing the routing.
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "Anzahl_Patienten = Anzahl_Patienten + 1")
-        PrintLine(1, "" & vbTab & vbTab & vbTab & vbTab & "RETURN 0")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "Anzahl_Patienten = Anzahl_Patienten + 1")
+        PrintLine(1, vbTab & vbTab & vbTab & vbTab & "RETURN 0")
         PrintLine(1, "  End Actions")
         PrintLine(1, "")
         PrintLine(1, "  END Zählen")
@@ -815,7 +815,7 @@ Public Class Form1
         ' The batch run lasts 86400 minutes, which is 60 days at 1440 per day. The command list
         ' then ends with QUIT.
         PrintLine(1, "BATCH time, 86400 ")
-        Print(1, "" & vbCrLf & "")
+        Print(1, vbCrLf)
         Print(1, "QUIT" & vbCrLf)
         ' Closing flushes the file. Button1 starts the simulator only after this returns.
         FileClose(1)
